@@ -1,0 +1,998 @@
+using System;
+using System.Text;
+using System.Windows.Forms;
+using Microsoft.WindowsCE.Forms;
+
+namespace BCD.net
+{
+    /// <summary>
+    /// Only the static byte-to-string helpers in this class are used by CBScanner; max, min and the
+    /// empty finalizer are not called from here.
+    /// </summary>
+    class BodyWindow : Microsoft.WindowsCE.Forms.MessageWindow
+    {
+        static string m_StrBarCodeData;
+        static uint m_unLen;
+
+        /// <summary>
+        /// Convert.ToByte throws OverflowException when the larger value is below 0 or above 255,
+        /// so both arguments must fit in a byte for a result.
+        /// </summary>
+        public byte max(int a, int b)
+        {
+            return System.Convert.ToByte((a > b) ? a : b);
+        }
+        /// <summary>
+        /// Same byte limit as max: a smaller value below 0 (for example min(-1, 5)) throws
+        /// OverflowException.
+        /// </summary>
+        public byte min(int a, int b)
+        {
+            return System.Convert.ToByte((a < b) ? a : b);
+        }
+ 
+        ~BodyWindow()
+        {
+        }
+        /// <summary>
+        /// Turns one byte value into a one-character string through ASCIIEncoding. Values outside
+        /// 0..255 throw ApplicationException; a byte argument always passes the check.
+        /// </summary>
+        static string Chr(int asciiCode)
+        {
+            if (asciiCode >= 0 && asciiCode <= 255)
+            {
+                System.Text.ASCIIEncoding asciiEncoding = new System.Text.ASCIIEncoding();
+                byte[] byteArray = new byte[] { (byte)asciiCode };
+                string strCharacter = asciiEncoding.GetString(byteArray, 0, 1);
+                return strCharacter;
+            }
+            else
+            {
+                throw new System.ApplicationException("ASCII Code is not valid.");
+            }
+        }
+        /// <summary>
+        /// Converts a NUL-terminated byte buffer to a string, one byte per character, stopping at
+        /// the first zero byte. A null array throws NullReferenceException from the foreach.
+        /// </summary>
+        public static string ByteToString(byte[] InBytes)
+        {
+            // These are static fields, so every caller and every CBScanner instance shares and
+            // overwrites the same result and length.
+            m_StrBarCodeData = "";
+            m_unLen = 0;
+            foreach (byte unknown in InBytes)
+            {
+                // The character is appended before the zero check, so a terminating NUL is briefly
+                // part of the string until the Substring below trims it.
+                m_StrBarCodeData += Chr(unknown).ToString();
+
+                if (unknown == 0)
+                    break;
+
+                m_unLen ++;
+            }
+            // m_unLen counts only the bytes before the first zero, so this drops the appended NUL.
+            // With bytes 'A','B',0,'C' the result is "AB". With no zero in the array the whole
+            // array is kept, and an empty array gives "".
+            m_StrBarCodeData = m_StrBarCodeData.Substring(0, (int)m_unLen);
+            return m_StrBarCodeData;
+        }
+    }
+
+
+    /// <summary>
+    /// Thin pass-through over the static BCS calls. Instances hold no device state except the
+    /// version string and bReturn, so several instances drive the same scanner.
+    /// </summary>
+    public class CBScanner
+    {        
+        private bool bReturn = false;
+        /// <summary>
+        /// Reported by GetBCDVersion; it is independent of the native library and BCS versions read
+        /// through the *VersionByte calls.
+        /// </summary>
+        private string strVersion = "V2.16";
+
+        public CBScanner()
+        {
+        }
+
+        ~CBScanner()
+        {
+        }
+
+        private void Initialize()
+        {
+        }
+
+        /// <summary>
+        /// Delegates to BodyWindow.ByteToString, so it shares that method's static result fields
+        /// and its stop-at-first-zero rule.
+        /// </summary>
+        public string ByteToStr(byte[] InBytes)
+        {
+            string strBarCode = BodyWindow.ByteToString(InBytes);
+            return strBarCode;
+        }
+
+        /// <summary>
+        /// Always returns true; the native call gives no result back here.
+        /// </summary>
+        public bool SetBarcodeLed(byte LedStatus)
+        {
+            BCS.BCS_SetBCLed(LedStatus);
+            return true;
+        }
+        public bool SetKeyPadLED(bool LedStatus)
+        {
+            BCS.BCS_SetKPLed(LedStatus);
+            return true;
+        }
+        /// <summary>
+        /// No range check on light, and the result is always true.
+        /// </summary>
+        public bool SetBrightness(int light)
+        {
+            BCS.BCS_SetBKLight(light);
+            return true;
+        }
+        public int GetBrightness()
+        {
+            return (BCS.BCS_GetBKLight());
+        }
+        public byte GetBatteryPercent()
+        {
+            return BCS.BCS_GetBatPcnt();
+        }
+        public byte GetBatteryStatus()
+        {
+            return BCS.BCS_GetBatSts();
+        }
+        /// <summary>
+        /// Gives one byte of the MAC address per call, chosen by indxMac, so a caller loops over
+        /// the indices to build the whole address.
+        /// </summary>
+        public byte GetMacAddressByte(int indxMac)
+        {
+            byte uChar = BCS.BCS_GetMacaddrByte(indxMac);
+            return uChar;
+        }
+        /// <summary>
+        /// BATorAC selects which of the two power-source settings is read; SetBkLTimeOutValue takes
+        /// the same selector.
+        /// </summary>
+        public byte GetBkLTimeOutVal(int BATorAC)
+        {
+            byte t_key = BCS.BCS_GetBkLTimeOut(BATorAC);
+            return t_key;
+        }
+        /// <summary>
+        /// Passes the selector and the index straight through without a range check and always
+        /// returns true.
+        /// </summary>
+        public bool SetBkLTimeOutValue(int BATorAC, byte BKLTTimeoutSetIndex)
+        {
+            BCS.BCS_SetBkLTimeOut(BATorAC, BKLTTimeoutSetIndex);
+            return true;
+        }
+        /// <summary>
+        /// Reads the suspend timeout for the power source chosen by BATorAC, as in
+        /// GetBkLTimeOutVal.
+        /// </summary>
+        public byte GetSuspend(int BATorAC)
+        {
+            byte t_key = BCS.BCS_GetSuspendTimeOut(BATorAC);
+            return t_key;
+        }
+        /// <summary>
+        /// No range check on either argument, and the return is always true regardless of the
+        /// native outcome.
+        /// </summary>
+        public bool SetSuspend(int BATorAC, byte SuspendTimeoutIndex)
+        {
+            BCS.BCS_SetSuspendTimeOut(BATorAC, SuspendTimeoutIndex);
+            return true;
+        }
+
+        /// <summary>
+        /// The string goes down as a bare char array with no terminator appended, unlike
+        /// SetHotKeyInfo. A null strPrefix throws NullReferenceException before the native call.
+        /// </summary>
+        public bool SetPrefix(string strPrefix)
+        {
+            BCS.BCS_SetPrefix(strPrefix.ToCharArray());
+            // Returns the bReturn field, which nothing in this class ever assigns after its false
+            // initialiser.
+            return bReturn;
+        }
+        public string GetPrefix()
+        {
+            string strPrefix = null;
+            // The native call writes into this StringBuilder, so its 1024-character capacity is
+            // the room the result gets.
+            StringBuilder pchPrefix = new StringBuilder(1024);
+            BCS.BCS_GetPrefixCS(pchPrefix);
+            strPrefix = pchPrefix.ToString();
+            return strPrefix;
+        }
+        public string GetSuffix()
+        {
+            string strSuffix = null;
+            // 1024-character buffer for the native call to fill, as in GetPrefix.
+            StringBuilder pchSuffix = new StringBuilder(1024);
+            BCS.BCS_GetSuffixCS(pchSuffix);
+            strSuffix = pchSuffix.ToString();
+            return strSuffix;
+        }
+        /// <summary>
+        /// Same handling as SetPrefix: no terminator is added, and null throws before the native
+        /// call.
+        /// </summary>
+        public bool SetSuffix(string strSuffix)
+        {
+            BCS.BCS_SetSuffix(strSuffix.ToCharArray());
+            return bReturn;
+        }
+
+        public void OnVibrator()
+        {
+            BCS.BCS_OnVibrator();
+        }
+        public void OnSound()
+        {
+            BCS.BCS_OnSound();
+        }
+        /// <summary>
+        /// Both strings come from 1024-character buffers filled by the native call. The method
+        /// always returns true, so a caller cannot tell from the result whether the key exists.
+        /// </summary>
+        public bool GetHotKeyInfo(int iKeyID, ref string strKeyInfo, ref string strAppParm)
+        {
+            StringBuilder pchKeyInfo = new StringBuilder(1024);
+            StringBuilder pchAppParm = new StringBuilder(1024);
+            BCS.BCS_GetHotKey(iKeyID, pchKeyInfo, pchAppParm);
+            strKeyInfo = pchKeyInfo.ToString();
+            strAppParm = pchAppParm.ToString();
+            return true;
+        }
+        /// <summary>
+        /// Always returns true; the native results are not checked.
+        /// </summary>
+        public bool SetHotKeyInfo(int iKeyID, string strKeyInfo, string strAppParm)
+        {
+            // The terminator is appended so the char arrays handed to the native call end in NUL.
+            // A null argument becomes "\0", because string concatenation treats null as empty.
+            strKeyInfo = strKeyInfo + '\0';
+            strAppParm = strAppParm + '\0';
+
+            BCS.BCS_SetHotKey(iKeyID, strKeyInfo.ToCharArray(), strAppParm.ToCharArray());
+            // Saving comes after the set so the saved function-key file holds the entry just
+            // written.
+            BCS.BCS_SaveFnKeyFile();
+            return true;
+        }
+
+        public bool SetTriggerTimeOut(int iVal)
+        {
+            // Only 3..10 is passed on; anything else returns false and leaves the native setting
+            // untouched.
+            if (iVal < 3 || iVal > 10)
+                return false;
+
+            BCS.BCS_SetTriggerTimeOut(iVal);
+            return true;
+        }
+        public int GetTriggerTimeOut()
+        {
+            int iVal = 0;
+            iVal = BCS.BCS_GetTriggerTimeOut();
+            return iVal;
+        }
+        public bool SetTerminateCode(int iVal)
+        {
+            // Accepts 0..3. Out-of-range values return false without calling the native side.
+            if (iVal < 0 || iVal > 3)
+                return false;
+
+            BCS.BCS_SetTCode(iVal);
+            return true;
+        }
+        public int GetTerminateCode()
+        {
+            int iVal = 0;
+            iVal = BCS.BCS_GetTCode();
+            return iVal;
+        }
+        public bool SetKeybdwedgeExKey(int iVal)
+        {
+            // Accepts 0..2; other values return false with no native call.
+            if (iVal > 2 || iVal < 0)
+                return false;
+
+            BCS.BCS_SetKeybdwedgeExKey(iVal);
+            return true;
+        }
+        public int GetKeybdwedgeExKey()
+        {
+            int iVal = 0;
+            iVal = BCS.BCS_GetKeybdwedgeExKey();
+            return iVal;
+        }
+        public bool SetBeepTimes(int iVal)
+        {
+            // Accepts 0..3; other values return false with no native call.
+            if (iVal > 3 || iVal < 0)
+                return false;
+
+            BCS.BCS_SetBeepTimes(iVal);
+            return true;
+        }
+        public int GetBeepTimes()
+        {
+            int iVal = 0;
+            iVal = BCS.BCS_GetBeepTimes();
+            return iVal;
+        }
+        public bool SetAutoScanInterval(int iVal)
+        {
+            // Accepts 0..6; other values return false with no native call.
+            if (iVal < 0 || iVal > 6)
+                return false;
+
+            BCS.BCS_SetAutoScanTimeInterval(iVal);
+            return true;
+        }
+        public int GetAutoScanInterval()
+        {
+            int iVal = 0;
+            iVal = BCS.BCS_GetAutoScanTimeInterval();
+            return iVal;
+        }
+
+        /// <summary>
+        /// Returns nothing itself. The serial number is read afterwards, one byte per call, through
+        /// GetSerialNumberByte.
+        /// </summary>
+        public void GetSerialNumber()
+        {
+            BCS.BCS_GetSerialNo();
+        }
+        public byte GetSerialNumberByte(int iVal)
+        {
+            byte byVal = BCS.BCS_GetSerialNoByte(iVal);
+            return byVal;
+        }
+        public byte GetWlanStatus()
+        {
+            byte wlanStatus = BCS.BCS_GetWLANStatus();
+            return wlanStatus;
+        }
+        public void SetWlanOnOff(bool OnOffWlan)
+        {
+            BCS.BCS_SetWLANOnOff(OnOffWlan);
+        }
+        public byte GetWlanSignal()
+        {
+            byte wlanSignal = BCS.BCS_GetWLANSignal();
+            return wlanSignal;
+        }
+        /// <summary>
+        /// Returns one byte of the native library version per index. GetBCDVersion reports this
+        /// wrapper's own string instead.
+        /// </summary>
+        public byte GetLibraryVersionByte(int iVal)
+        {
+            byte version = BCS.BCS_GetLibVersionByte(iVal);
+            return version;
+        }
+        public byte GetBCSVersionByte(int iVal)
+        {
+            byte version = BCS.BCS_GetBCSVersionByte(iVal);
+            return version;
+        }
+        /// <summary>
+        /// This is the fixed version string held in this class, not a value read from the device.
+        /// </summary>
+        public string GetBCDVersion()
+        {
+            return strVersion;
+        }
+        public bool GetUPCA()
+        {
+            bool bState = BCS.BCS_GETUPCA();
+            return bState;
+        }
+        public bool GetUPCE()
+        {
+            bool bState = BCS.BCS_GETUPCE();
+            return bState;
+        }
+        public bool GetUPCE1()
+        {
+            bool bState = BCS.BCS_GETUPCE1();
+            return bState;
+        }
+        public bool GetEAN8()
+        {
+            bool bState = BCS.BCS_GETEAN8();
+            return bState;
+        }
+        public bool GetEAN13()
+        {
+            bool bState = BCS.BCS_GETEAN13();
+            return bState;
+        }
+        public bool GetBooklandEAN()
+        {
+            bool bState = BCS.BCS_GETBooklandEAN();
+            return bState;
+        }
+        public bool GetCouponCode()
+        {
+            bool bState = BCS.BCS_GETCouponCode();
+            return bState;
+        }
+        public bool GetCode128()
+        {
+            bool bState = BCS.BCS_GETCode128();
+            return bState;
+        }
+        public bool GetUCCEAN128()
+        {
+            bool bState = BCS.BCS_GETUCCEAN128();
+            return bState;
+        }
+        public bool GetISBT128()
+        {
+            bool bState = BCS.BCS_GETISBT128();
+            return bState;
+        }
+        public bool GetCode39()
+        {
+            bool bState = BCS.BCS_GETCode39();
+            return bState;
+        }
+        public bool GetTriopticCode39()
+        {
+            bool bState = BCS.BCS_GETTriopticCode39();
+            return bState;
+        }
+        public bool GetCode93()
+        {
+            bool bState = BCS.BCS_GETCode93();
+            return bState;
+        }
+        public bool GetCode11()
+        {
+            bool bState = BCS.BCS_GETCode11();
+            return bState;
+        }
+        public bool GetInterleaved2of5()
+        {
+            bool bState = BCS.BCS_GETInterleaved2of5();
+            return bState;
+        }
+        public bool GetDiscrete2of5()
+        {
+            bool bState = BCS.BCS_GETDiscrete2of5();
+            return bState;
+        }
+        public bool GetChinese2of5()
+        {
+            bool bState = BCS.BCS_GETChinese2of5();
+            return bState;
+        }
+        public bool GetCodabar()
+        {
+            bool bState = BCS.BCS_GETCodabar();
+            return bState;
+        }
+        public bool GetMSI()
+        {
+            bool bState = BCS.BCS_GETMSI();
+            return bState;
+        }
+        public bool GetRSS14()
+        {
+            bool bState = BCS.BCS_GETRSS14();
+            return bState;
+        }
+        public bool GetRSSLimited()
+        {
+            bool bState = BCS.BCS_GETRSSLimited();
+            return bState;
+        }
+        public bool GetRSSExpanded()
+        {
+            bool bState = BCS.BCS_GETRSSExpanded();
+            return bState;
+        }
+        public void SetUPCA(bool state)
+        {
+            BCS.BCS_SETUPCA(state);
+        }
+        public void SetUPCE(bool state)
+        {
+            BCS.BCS_SETUPCE(state);
+        }
+        public void SetUPCE1(bool state)
+        {
+            BCS.BCS_SETUPCE1(state);
+        }
+        public void SetEAN8(bool state)
+        {
+            BCS.BCS_SETEAN8(state);
+        }
+        public void SetEAN13(bool state)
+        {
+            BCS.BCS_SETEAN13(state);
+        }
+        public void SetBooklandEAN(bool state)
+        {
+            BCS.BCS_SETBooklandEAN(state);
+        }
+        public void SetCouponCode(bool state)
+        {
+            BCS.BCS_SETCouponCode(state);
+        }
+        public void SetCode128(bool state)
+        {
+            BCS.BCS_SETCode128(state);
+        }
+        public void SetUCCEAN128(bool state)
+        {
+            BCS.BCS_SETUCCEAN128(state);
+        }
+        public void SetISBT128(bool state)
+        {
+            BCS.BCS_SETISBT128(state);
+        }
+        public void SetCode39(bool state)
+        {
+            BCS.BCS_SETCode39(state);
+        }
+        public void SetTriopticCode39(bool state)
+        {
+            BCS.BCS_SETTriopticCode39(state);
+        }
+        public void SetCode93(bool state)
+        {
+            BCS.BCS_SETCode93(state);
+        }
+        public void SetCode11(bool state)
+        {
+            BCS.BCS_SETCode11(state);
+        }
+        public void SetInterleaved2of5(bool state)
+        {
+            BCS.BCS_SETInterleaved2of5(state);
+        }
+        public void SetDiscrete2of5(bool state)
+        {
+            BCS.BCS_SETDiscrete2of5(state);
+        }
+        public void SetChinese2of5(bool state)
+        {
+            BCS.BCS_SETChinese2of5(state);
+        }
+        public void SetCodabar(bool state)
+        {
+            BCS.BCS_SETCodabar(state);
+        }
+        public void SetMSI(bool state)
+        {
+            BCS.BCS_SETMSI(state);
+        }
+        public void SetRSS14(bool state)
+        {
+            BCS.BCS_SETRSS14(state);
+        }
+        public void SetRSSLimited(bool state)
+        {
+            BCS.BCS_SETRSSLimited(state);
+        }
+        public void SetRSSExpanded(bool state)
+        {
+            BCS.BCS_SETRSSExpanded(state);
+        }
+        public bool StartBarcodeScan()
+        {
+            bool bActive = BCS.BCS_StartBarcodeScan();
+            return bActive;
+        }
+        public void StopBarcodeScan()
+        {
+            BCS.BCS_StopBarcodeScan();
+        }
+        public void AppControlBarcode(byte OnOff)
+        {
+            BCS.BCS_AppControlBarcode(OnOff);
+        }
+        public bool CheckAPPControlBarcodeNoUsed()
+        {
+            bool bRet = BCS.BCS_CheckAPPControlBarcodeNoUsed();
+            return bRet;
+        }
+        public bool GetSoftwareHandshaking()
+        {
+            bool bState = BCS.BCS_GetSoftwareHandshaking();
+            return bState;
+        }
+        public bool GetPacketFormat()
+        {
+            bool bState = BCS.BCS_GetPacketFormat();
+            return bState;
+        }
+        public void SetSoftwareHandshaking(bool state)
+        {
+            BCS.BCS_SetSoftwareHandshaking(state);
+        }
+        public void SetPacketFormat(bool state)
+        {
+            BCS.BCS_SetPacketFormat(state);
+        }
+        /// <summary>
+        /// Passes through whatever array the native call returns, including null; ByteToStr can
+        /// turn the NUL-terminated bytes into a string.
+        /// </summary>
+        public byte[] GetBuffer()
+        {
+            byte[] pbBarcodeData = null;
+            pbBarcodeData = BCS.BCS_GetBuffer();
+            return pbBarcodeData;
+        }
+        /// <summary>
+        /// Returns the native result unchanged; CloseBarcode and ReInitBarcode do the same for
+        /// their calls.
+        /// </summary>
+        public bool InitBarcode()
+        {
+            bool bVal = BCS.BCS_InitBarcode();
+            return bVal;
+        }
+        public bool CloseBarcode()
+        {
+            bool bVal = BCS.BCS_CloseBarcode();
+            return bVal;
+        }
+        /// <summary>
+        /// The native side fills a 1024-character buffer, so that is the most it can return.
+        /// </summary>
+        public string GetBarcodeData()
+        {
+            string strData = null;
+            StringBuilder pchData = new StringBuilder(1024);
+            BCS.BCS_GetBarcodeDataCS(pchData);
+            strData = pchData.ToString();
+            return strData;
+        }
+        /// <summary>
+        /// Filled by the native call into a 1024-character buffer, like GetBarcodeData.
+        /// </summary>
+        public string GetBarcodeType()
+        {
+            string strBarcodeType = null;
+            StringBuilder pchType = new StringBuilder(1024);
+            BCS.BCS_GetBarcodeTypeCS(pchType);
+            strBarcodeType = pchType.ToString();
+            return strBarcodeType;
+        }
+        public bool GetFnKey()
+        {
+            return BCS.BCS_GetFnKey();
+        }
+        public bool SetFnKey(bool fnOnOff)
+        {
+            return BCS.BCS_SetFnKey(fnOnOff);
+        }
+        public byte GetAlphaKey()
+        {
+            return BCS.BCS_GetAlphaKey();
+        }
+        public byte GetFN1Key()
+        {
+            return BCS.BCS_GetFN1Key();
+        }
+        public byte GetFN2Key()
+        {
+            return BCS.BCS_GetFN2Key();
+        }
+        public byte GetShiftKey()
+        {
+            return BCS.BCS_GetShiftKey();
+        }
+        public byte GetNumberMode()
+        {
+            return BCS.BCS_GetNumberMode();
+        }
+        public bool SetNumberMode()
+        {
+            return BCS.BCS_SetNumberMode();
+        }
+        public byte GetAlphaMode()
+        {
+            return BCS.BCS_GetAlphaMode();
+        }
+        public bool SetAlphaMode(byte keymode)
+        {
+            return BCS.BCS_SetAlphaMode(keymode);
+        }
+        public byte GetFuncMode()
+        {
+            return BCS.BCS_GetFuncMode();
+        }
+        public bool SetFuncMode(byte keymode)
+        {
+            return BCS.BCS_SetFuncMode(keymode);
+        }
+        public byte GetFunc1Mode()
+        {
+            return BCS.BCS_GetFunc1Mode();
+        }
+        public bool SetFunc1Mode(byte keymode)
+        {
+            return BCS.BCS_SetFunc1Mode(keymode);
+        }
+        public byte GetEnableAlphaStatus()
+        {
+            return BCS.BCS_GetEnableAlphaStatus();
+        }
+        public bool EnableAlphaKey(byte byValue)
+        {
+            return BCS.BCS_EnableAlphaKey(byValue);
+        }
+        public byte GetEnableFuncStatus()
+        {
+            return BCS.BCS_GetEnableFuncStatus();
+        }
+        public bool EnableFuncKey(byte byValue)
+        {
+            return BCS.BCS_EnableFuncKey(byValue);
+        }
+        public byte GetEnableFunc1Status()
+        {
+            return BCS.BCS_GetEnableFunc1Status();
+        }
+        public bool EnableFunc1Key(byte byValue)
+        {
+            return BCS.BCS_EnableFunc1Key(byValue);
+        }
+        public byte GetCodeIDCharacter()
+        {
+            return BCS.BCS_GetCodeIDCharacter();
+        }
+        public void SetCodeIDCharacter(byte state)
+        {
+            BCS.BCS_SetCodeIDCharacter(state);
+        }
+        public byte GetVibrator()
+        {
+            return BCS.BCS_GetVibrator();
+        }
+        public bool SetVibrator(byte byVibrate)
+        {
+            return BCS.BCS_SetVibrator(byVibrate);
+        }
+        /// <summary>
+        /// The window handle is taken as a uint and passed on as is; DeregAPHandle takes no handle.
+        /// </summary>
+        public bool RegAPHandle(uint hwndAP)
+        {
+            return BCS.BCS_RegAPHandle(hwndAP);
+        }
+        public bool DeregAPHandle()
+        {
+            return BCS.BCS_DeregAPHandle();
+        }
+        public void DisableSpecialKey(bool keystatus)
+        {
+            BCS.BCS_DisableSpecialKey(keystatus);
+        }
+        public bool SetScreenRotation(byte byEnable)
+        {
+            return BCS.BCS_SetScreenRotation(byEnable);
+        }
+        public bool SetKBLock(byte byEnable)
+        {
+            return BCS.BCS_SetKBLock(byEnable);
+        }
+        public byte GetBlueToothStatus()
+        {
+            byte blueToothStatus = BCS.BCS_GetBlueToothStatus();
+            return blueToothStatus;
+        }
+        public void SetBlueToothOnOff(bool OnOffBT)
+        {
+            BCS.BCS_SetBlueToothOnOff(OnOffBT);
+        }
+        public void WarmReset()
+        {
+            BCS.BCS_WarmReset();
+        }
+        public void ColdReset()
+        {
+            BCS.BCS_ColdReset();
+        }
+        public bool ReInitBarcode()
+        {
+            return BCS.BCS_ReInitBarcode();
+        }
+        /// <summary>
+        /// The Int64 return only widens what BCS_GetWlanBeacons gives back; no conversion happens
+        /// here.
+        /// </summary>
+        public Int64 GetWlanBeacons()
+        {
+            Int64 iVal = BCS.BCS_GetWlanBeacons();
+            return iVal;
+        }
+        public Int64 GetWlanChannel()
+        {
+            Int64 iVal = BCS.BCS_GetWlanConnChannel();
+            return iVal;
+        }
+        public int GetWLANSignaldbm()
+        {
+            int iVal = BCS.BCS_GetWLANSignaldbm();
+            return iVal;
+        }
+        /// <summary>
+        /// One byte of the access point MAC address per call, indexed like GetMacAddressByte.
+        /// </summary>
+        public byte GetWlanAPMACAddressByte(int indxMac)
+        {
+            byte byVal = BCS.BCS_GetWlanAPMACAddress(indxMac);
+            return byVal;
+        }
+        public bool GetBCSettings()
+        {
+            return BCS.BCS_GetBCSettings();
+        }
+        public void UpdateBCSettings()
+        {
+            BCS.BCS_UpdateBCSettings();
+        }
+        public void SetDefault()
+        {
+            BCS.BCS_SetDefault();
+        }
+        public void CleanBarcodeData()
+        {
+            BCS.BCS_CleanBarcodeData();
+        }
+        public bool SetContinueModeOnOff(bool ON_OFF)
+        {
+            return BCS.BCS_SetContinueModeOnOff(ON_OFF);
+        }
+        public void SetLaserOnOFF()
+        {
+            BCS.BCS_SetLaserOnOFF();
+        }
+        public bool CheckNetworkStat()
+        {
+            return BCS.BCS_CheckNetworkStat();
+        }
+        public bool GetWlanPowerStatus()
+        {
+            return BCS.BCS_GetWlanPowerStatus();
+        }
+        public bool ConnectWlan()
+        {
+            return BCS.BCS_ConnectWlan();
+        }
+        public byte GetScanEngineType()
+        {
+            return BCS.BCS_GetScanEngineType();
+        }
+        public bool SetUSBSwitch(byte bySW)
+        {
+            return BCS.BCS_SetUSBSwitch(bySW);
+        }
+        public byte GetUSBSwitch()
+        {
+            return BCS.BCS_GetUSBSwitch();
+        }
+
+        public void SetMaxicode(bool state)
+        {
+            BCS.BCS_SETMaxicode(state);
+        }
+        public bool GetMaxicode()
+        {
+            bool bState = BCS.BCS_GETMaxicode();
+            return bState;
+        }
+
+        public void SetAztec(bool state)
+        {
+            BCS.BCS_SETAztec(state);
+        }
+        public bool GetAztec()
+        {
+            bool bState = BCS.BCS_GETAztec();
+            return bState;
+        }
+
+        public void SetPDF417(bool state)
+        {
+            BCS.BCS_SETPDF417(state);
+        }
+        public bool GetPDF417()
+        {
+            bool bState = BCS.BCS_GETPDF417();
+            return bState;
+        }
+
+        public void SetQRCode(bool state)
+        {
+            BCS.BCS_SETQRCode(state);
+        }
+        public bool GetQRCode()
+        {
+            bool bState = BCS.BCS_GETQRCode();
+            return bState;
+        }
+
+        public void SetUKPostal(bool state)
+        {
+            BCS.BCS_SETUKPostal(state);
+        }
+        public bool GetUKPostal()
+        {
+            bool bState = BCS.BCS_GETUKPostal();
+            return bState;
+        }
+
+        public void SetUSPostnet(bool state)
+        {
+            BCS.BCS_SETUSPostnet(state);
+        }
+        public bool GetUSPostnet()
+        {
+            bool bState = BCS.BCS_GETUSPostnet();
+            return bState;
+        }
+
+        public void SetMicroPDF417(bool state)
+        {
+            BCS.BCS_SETMicroPDF417(state);
+        }
+        public bool GetMicroPDF417()
+        {
+            bool bState = BCS.BCS_GETMicroPDF417();
+            return bState;
+        }
+
+        public void SetMicroQR(bool state)
+        {
+            BCS.BCS_SETMicroQR(state);
+        }
+        public bool GetMicroQR()
+        {
+            bool bState = BCS.BCS_GETMicroQR();
+            return bState;
+        }
+
+        public void SetMatrix2of5(bool state)
+        {
+            BCS.BCS_SETMatrix2of5(state);
+        }
+        public bool GetMatrix2of5()
+        {
+            bool bState = BCS.BCS_GETMatrix2of5();
+            return bState;
+        }
+
+        public void SetDataMatrix(bool state)
+        {
+            BCS.BCS_SETDataMatrix(state);
+        }
+        public bool GetDataMatrix()
+        {
+            bool bState = BCS.BCS_GETDataMatrix();
+            return bState;
+        }
+    }
+}
