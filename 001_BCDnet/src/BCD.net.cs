@@ -994,5 +994,55 @@ namespace BCD.net
             bool bState = BCS.BCS_GETDataMatrix();
             return bState;
         }
+
+        public void SetIATA(bool state)
+        {
+            BCS.BCS_SETIATA(state);
+        }
+        public bool GetIATA()
+        {
+            bool bState = BCS.BCS_GETIATA();
+            return bState;
+        }
+
+        public void SetCode4(bool state)
+        {
+            BCS.BCS_SETCode4(state);
+        }
+        public bool GetCode4()
+        {
+            bool bState = BCS.BCS_GETCode4();
+            return bState;
+        }
+
+        public void SetKoreaCode35(bool state)
+        {
+            BCS.BCS_SETKoreaCode35(state);
+        }
+        public bool GetKoreaCode35()
+        {
+            bool bState = BCS.BCS_GETKoreaCode35();
+            return bState;
+        }
+
+        public void SetGTIN(bool state)
+        {
+            BCS.BCS_SETGTIN(state);
+        }
+        public bool GetGTIN()
+        {
+            bool bState = BCS.BCS_GETGTIN();
+            return bState;
+        }
+
+        public void SetUPCEAN25(bool state)
+        {
+            BCS.BCS_SETUPCEAN25(state);
+        }
+        public bool GetUPCEAN25()
+        {
+            bool bState = BCS.BCS_GETUPCEAN25();
+            return bState;
+        }
     }
 }

@@ -605,5 +605,35 @@ namespace BCD.net
 
 		[DllImport("BCS.dll", EntryPoint="BCS_GETDataMatrix")]
 		public static extern bool BCS_GETDataMatrix();
+
+		[DllImport("BCS.dll", EntryPoint="BCS_SETIATA")]
+		public static extern void BCS_SETIATA(bool state);
+
+		[DllImport("BCS.dll", EntryPoint="BCS_GETIATA")]
+		public static extern bool BCS_GETIATA();
+
+		[DllImport("BCS.dll", EntryPoint="BCS_SETCode4")]
+		public static extern void BCS_SETCode4(bool state);
+
+		[DllImport("BCS.dll", EntryPoint="BCS_GETCode4")]
+		public static extern bool BCS_GETCode4();
+
+		[DllImport("BCS.dll", EntryPoint="BCS_SETKoreaCode35")]
+		public static extern void BCS_SETKoreaCode35(bool state);
+
+		[DllImport("BCS.dll", EntryPoint="BCS_GETKoreaCode35")]
+		public static extern bool BCS_GETKoreaCode35();
+
+		[DllImport("BCS.dll", EntryPoint="BCS_SETGTIN")]
+		public static extern void BCS_SETGTIN(bool state);
+
+		[DllImport("BCS.dll", EntryPoint="BCS_GETGTIN")]
+		public static extern bool BCS_GETGTIN();
+
+		[DllImport("BCS.dll", EntryPoint="BCS_SETUPCEAN25")]
+		public static extern void BCS_SETUPCEAN25(bool state);
+
+		[DllImport("BCS.dll", EntryPoint="BCS_GETUPCEAN25")]
+		public static extern bool BCS_GETUPCEAN25();
 	}
 }
