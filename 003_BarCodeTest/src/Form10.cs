@@ -214,8 +214,8 @@ namespace BarCodeTest
 		{
 		    // Reset on each load; only listView1_ItemCheck sets it.
 		    blItemChange = false;
-			BScanner.BarCodeEnable();
-			BScanner.GetBarCodeSetting();
+			BScanner.InitBarcode();
+			BScanner.GetBCSettings();
 			   
 			// Removes the placeholder "BarCode 128" row built in InitializeComponent before the
 			// real rows are added.
@@ -246,61 +246,61 @@ namespace BarCodeTest
 				case 0://UNKnow_Code
 					break;
                 case 1://CODE39_32 
-					AddInfoToItem(1, BScanner.GetCode39Enable()); 
+					AddInfoToItem(1, BScanner.GetCode39()); 
 					break;
 				case 2://INDURSTRIAL2OF5    
-					AddInfoToItem(2, BScanner.GetInd25Enable()); 
+					AddInfoToItem(2, BScanner.GetDiscrete2of5()); 
 					break;
 				case 3://CHINA_POSTAGE
-					AddInfoToItem(3, BScanner.GetChPostEnable()); 
+					AddInfoToItem(3, BScanner.GetChinese2of5()); 
 					break;
 				case 4://CODE93                       
-					AddInfoToItem(4, BScanner.GetCode93Enable()); 
+					AddInfoToItem(4, BScanner.GetCode93()); 
 					break;
 				case 5://MATRIX2OF5    
-					AddInfoToItem(5, BScanner.GetMatrix25Enable()); 
+					AddInfoToItem(5, BScanner.GetMatrix2of5()); 
 					break;
 				case 6://IATA    
-					AddInfoToItem(6, BScanner.GetIATAEnable()); 
+					AddInfoToItem(6, BScanner.GetIATA()); 
 					break;
 				case 7://CODE128 CODE128 
-					AddInfoToItem(7, BScanner.GetCode128Enable()); 
+					AddInfoToItem(7, BScanner.GetCode128()); 
 					break;
 				case 8://CODE11       
-					AddInfoToItem(8, BScanner.GetCode11Enable()); 
+					AddInfoToItem(8, BScanner.GetCode11()); 
 					break;
 				case 9://MSI__PLESSEY                   
-					AddInfoToItem(9, BScanner.GetMSIPLESSEYEnable()); 
+					AddInfoToItem(9, BScanner.GetMSI()); 
 					break;
 				case 10://EAN_13__UPC_A              
-					AddInfoToItem(EAN_13__UPC_A, BScanner.GetEAN13Enable()); 
+					AddInfoToItem(EAN_13__UPC_A, BScanner.GetEAN13()); 
 					break;
 				case 11://UPC_E CODE128 EAN-128       
-					AddInfoToItem(UPC_E__UCC_EAN_128, BScanner.GetUPCEEnable()); 
+					AddInfoToItem(UPC_E__UCC_EAN_128, BScanner.GetUPCE()); 
 					break;
 				case 12://INTERLEAVED2OF5       
-					AddInfoToItem(INTERLEAVED2OF5, BScanner.GetInt25Enable()); 
+					AddInfoToItem(INTERLEAVED2OF5, BScanner.GetInterleaved2of5()); 
 					break;
 				case 13://CODABAR__NW7           
-					AddInfoToItem(CODABAR__NW7, BScanner.GetCodabarEnable()); 
+					AddInfoToItem(CODABAR__NW7, BScanner.GetCodabar()); 
 					break;
 				case 14://EAN_8__JAN_8              
-					AddInfoToItem(EAN_8__JAN_8, BScanner.GetEAN8Enable()); 
+					AddInfoToItem(EAN_8__JAN_8, BScanner.GetEAN8()); 
 					break;
 				case 15://CODE4        
-					AddInfoToItem(CODE4, BScanner.GetCode4Enable()); 
+					AddInfoToItem(CODE4, BScanner.GetCode4()); 
 					break;
 				case 16://ISBN         
-					AddInfoToItem(ISBN, BScanner.GetISBNEnable()); 
+					AddInfoToItem(ISBN, BScanner.GetBooklandEAN()); 
 					break;
 				case 17://KOREA_CODE35        
-					AddInfoToItem(KOREA_CODE35, BScanner.GetKoreaCode35Enable()); 
+					AddInfoToItem(KOREA_CODE35, BScanner.GetKoreaCode35()); 
 					break;
 				case 18://GTIN         
-					AddInfoToItem(GTIN, BScanner.GetGTINEnable()); 
+					AddInfoToItem(GTIN, BScanner.GetGTIN()); 
 					break;
 				case 19://UPC_EAN_Add_ON2__5   
-					AddInfoToItem(UPC_EAN_Add_ON2__5, BScanner.GetUPCEAN25Enable()); 
+					AddInfoToItem(UPC_EAN_Add_ON2__5, BScanner.GetUPCEAN25()); 
 					break;									
 			}
 		}
@@ -317,61 +317,61 @@ namespace BarCodeTest
 				case 0://UNKnow_Code
 					break;
 				case 1://CODE39
-					BScanner.SetCode39Enable(blVal); 
+					BScanner.SetCode39(blVal); 
 					break;
 				case 2://INDURSTRIAL2OF5    
-					BScanner.SetInd25Enable(blVal); 
+					BScanner.SetDiscrete2of5(blVal); 
 					break;
 				case 3://CHINA_POSTAGE
-					BScanner.SetChPostEnable(blVal); 
+					BScanner.SetChinese2of5(blVal); 
 					break;
 				case 4://CODE93  
-					BScanner.SetCode93Enable(blVal); 
+					BScanner.SetCode93(blVal); 
 					break;
 				case 5://MATRIX2OF5    
-					BScanner.SetMatrix25Enable(blVal); 
+					BScanner.SetMatrix2of5(blVal); 
 					break;
 				case 6://IATA    
-					BScanner.SetIATAEnable(blVal); 
+					BScanner.SetIATA(blVal); 
 					break;
 				case 7://CODE128          
-					BScanner.SetCode128Enable(blVal); 
+					BScanner.SetCode128(blVal); 
 					break;
 				case 8://CODE11          
-					BScanner.SetCode11Enable(blVal); 
+					BScanner.SetCode11(blVal); 
 					break;
 				case 9://MSI__PLESSEY         
-					BScanner.SetMSIPLESSEYEnable(blVal); 
+					BScanner.SetMSI(blVal); 
 					break;
 				case 10://EAN_13__UPC_A              
-					BScanner.SetEAN13Enable(blVal); 
+					BScanner.SetEAN13(blVal); 
 					break;
 				case 11://UPC_E CODE128 EAN-128       
-					BScanner.SetUPCEEnable(blVal); 
+					BScanner.SetUPCE(blVal); 
 					break;
 				case 12://INTERLEAVED2OF5      
-					BScanner.SetInt25Enable(blVal); 
+					BScanner.SetInterleaved2of5(blVal); 
 					break;
 				case 13://CODABAR__NW7        
-					BScanner.SetCodabarEnable(blVal); 
+					BScanner.SetCodabar(blVal); 
 					break;
 				case 14://EAN_8__JAN_8              
-					BScanner.SetEAN8Enable(blVal); 
+					BScanner.SetEAN8(blVal); 
 					break;
 				case 15://CODE4        
-					BScanner.SetCode4Enable(blVal); 
+					BScanner.SetCode4(blVal); 
 					break;
 				case 16://ISBN         
-					BScanner.SetISBNEnable(blVal); 
+					BScanner.SetBooklandEAN(blVal); 
 					break;
 				case 17://KOREA_CODE35        
-					BScanner.SetKoreaCode35Enable(blVal); 
+					BScanner.SetKoreaCode35(blVal); 
 					break;
 				case 18://GTIN         
-					BScanner.SetGTINEnable(blVal); 
+					BScanner.SetGTIN(blVal); 
 					break;
 				case 19://UPC_EAN_Add_ON2__5   
-					BScanner.SetUPCEAN25Enable(blVal); 
+					BScanner.SetUPCEAN25(blVal); 
 					break;									
 			}
 		}
@@ -381,7 +381,7 @@ namespace BarCodeTest
 		{
 			blItemChange = true;
 			// List row 0 holds CodeIDs[1] because index 0 never gets a row, so rows are shifted by
-			// one. For example, checking row 0 ("Code39/Code32") reaches case 1, SetCode39Enable.
+			// one. For example, checking row 0 ("Code39/Code32") reaches case 1, SetCode39.
 			int index = e.Index + 1;
 			// ItemCheck fires before the checkbox changes, so the new state comes from NewValue,
 			// not from the item. Indeterminate counts as off.
@@ -394,17 +394,17 @@ namespace BarCodeTest
 
 		private void Form10_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			// Runs on every close, by OK or otherwise, and pairs with BarCodeEnable in
+			// Runs on every close, by OK or otherwise, and pairs with InitBarcode in
 			// Form10_Load.
-			BScanner.BarcodeDisable();
+			BScanner.CloseBarcode();
 		}
 
 		private void btnOK_Click_1(object sender, System.EventArgs e)
 		{
-		    // Each check was already sent to the scanner through a Set...Enable call. OK only adds
-		    // SetBarCodeSetting, and only after a change; closing any other way skips it.
+		    // Each check was already sent to the scanner through a Set... call. OK only adds
+		    // UpdateBCSettings, and only after a change; closing any other way skips it.
 		    if(blItemChange == true)
-				BScanner.SetBarCodeSetting();
+				BScanner.UpdateBCSettings();
 			this.Close();
 		}
 	}
