@@ -123,16 +123,16 @@ namespace BarCodeTest
 		private void button1_Click(object sender, System.EventArgs e)
 		{
 			if(checkBox1.Checked)
-				BScanner.SetScannerKey(true);
+				BCS.SetScanKey(true);
 			else
 				if(checkBox2.Checked)
-					BScanner.SetScannerKey(false);
+					BCS.SetScanKey(false);
 
 			if(checkBox3.Checked)
-				BScanner.SetFuncKey(true);
+				BCS.SetFuncKey(true);
 			else
 				if(checkBox4.Checked)
-					BScanner.SetFuncKey(false);
+					BCS.SetFuncKey(false);
 
 			this.Close();
 		} 
@@ -145,8 +145,8 @@ namespace BarCodeTest
 		/// </summary>
 		private void Form1_Load(object sender, System.EventArgs e)
 		{
-			blRet=BScanner.GetScannerKey();
-			blRet2=BScanner.GetFuncKey();
+			blRet=BCS.GetScanKey();
+			blRet2=BCS.GetFuncKey();
 
 			if(blRet)
 			{
@@ -201,7 +201,7 @@ namespace BarCodeTest
 
 		private void Form1_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			Application.Exit();
+			Application.ExitThread();
 		}
 	}//end class
 }//end name space

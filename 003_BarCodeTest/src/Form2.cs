@@ -108,7 +108,7 @@ namespace BarCodeTest
 
 		/// <summary>
 		/// The message loop ends when this form closes. Form4 also ends it through
-		/// Application.Exit.
+		/// Application.ExitThread.
 		/// </summary>
 		static void Main() 
 		{
@@ -140,7 +140,7 @@ namespace BarCodeTest
 
 		private void button4_Click(object sender, System.EventArgs e)
 		{
-			Form15 f15 = new Form15();
+			Form10 f15 = new Form10();
 			f15.Show();		
 		}
 

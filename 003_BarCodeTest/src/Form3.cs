@@ -117,7 +117,7 @@ namespace BarCodeTest
 		#region function
 		private void Form3_Load(object sender, System.EventArgs e)
 		{
-			int iVal = BScanner.GetWakeupKey();
+			int iVal = BCS.GetWakeupKey();
 			SetWakeupKeyValToControl(iVal);
 		}
 		
@@ -126,12 +126,13 @@ namespace BarCodeTest
 		#region SetWakeupKeyValToControl
 		/// <summary>
 		/// Bit map: F1=0x01, F2=0x02, F3=0x04, F4=0x08, scanner buttons=0x10; e.g. 0x05 checks F1
-		/// and F3. Checking a box fires its CheckStateChanged handler, which also sets the bit in
-		/// m_BCD.iWakeup, so the mask follows the device value.
+		/// and F3. m_BCD.iWakeup starts as the device value, since setting Checked from code does
+		/// not raise CheckStateChanged under Mono; a click then sets or clears its box's bit.
 		/// </summary>
 		private void SetWakeupKeyValToControl(int iVal)
 		{
 			int iRet;
+			m_BCD.iWakeup = iVal;
 			iRet = iVal&0x01;
 			if(iRet == 1)
 				checkBox1.Checked = true;
@@ -170,7 +171,7 @@ namespace BarCodeTest
 			// wakeup keys in place.
 			int iVal = m_BCD.iWakeup;
 			if(iVal!=0)
-				BScanner.SetWakeupKey(iVal);
+				BCS.SetWakeupKey(iVal);
 			Close();
 			Application.Exit();
 		}
@@ -236,7 +237,7 @@ namespace BarCodeTest
 		#endregion
 		private void Form3_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			Application.Exit();
+			Application.ExitThread();
 		}
 	}//end class
 }//end name space

@@ -218,9 +218,9 @@ namespace BarCodeTest
 
 		private void Form4_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			// Application.Exit ends the whole program. Leaving this screen by OK, by Default or by
-			// the close box therefore also closes the main menu.
-			Application.Exit();		
+			// Application.ExitThread ends the whole program. Leaving this screen by OK, by Default or
+			// by the close box therefore also closes the main menu.
+			Application.ExitThread();		
 		}
 
 		private void btnDefault_Click(object sender, System.EventArgs e)

@@ -62,6 +62,7 @@ namespace BarCodeTest
 			this.Controls.Add(this.button1);
 			this.Controls.Add(this.textBox1);
 			this.Text = "Scan Test";
+			this.KeyPreview = true;
 			this.KeyDown += new System.Windows.Forms.KeyEventHandler(this.Form8_KeyDown);
 			this.Closing += new System.ComponentModel.CancelEventHandler(this.Form8_Closing);
 			this.Load += new System.EventHandler(this.Form8_Load);
@@ -128,9 +129,9 @@ namespace BarCodeTest
 		{
 			// Reads the whole 4096-byte buffer after each scan, one call per byte, then turns it
 			// into text for display.
-			BScanner.GetBarCode();
+			BCS.GetBarCode();
 			for(i=0;i<4096;i++)
-				byData[i]=BScanner.GetBarCodeByte(i);
+				byData[i]=BCS.GetBarCodeByte(i);
 
 			string strTemp = BScanner.ByteToStr(byData);
 			textBox1.Text = strTemp;
@@ -147,11 +148,11 @@ namespace BarCodeTest
 			BScanner.StartBarcodeScan();
 			BScanner.StopBarcodeScan();
 			
-			BScanner.SetLaserMask(true);
+			BCS.SetLMask(true);
 			BScanner.SetKeybdwedgeExKey(2); // set CR terminated keystrokes 
-			BScanner.SetFuncKey(true);
+			BCS.SetFuncKey(true);
 			// With the trigger key off, scanning is driven from KeyDown and KeyUp on this form.
-			BScanner.SetScannerKey(false);	//key trigger
+			BCS.SetScanKey(false);	//key trigger
 			BScanner.SetTerminateCode(0);  // set the terminator as 0(none)
 		}
 		/// <summary>
@@ -160,10 +161,10 @@ namespace BarCodeTest
 		/// </summary>
 		private void DeInitPara()
 		{
-			BScanner.SetLaserMask(false);
+			BCS.SetLMask(false);
 			BScanner.SetKeybdwedgeExKey(1);
-			BScanner.SetFuncKey(true);
-			BScanner.SetScannerKey(true);	//key trigger
+			BCS.SetFuncKey(true);
+			BCS.SetScanKey(true);	//key trigger
 			BScanner.SetTerminateCode(1);  // set the terminator as 1(CR)
 		}
 		
@@ -178,7 +179,7 @@ namespace BarCodeTest
 			// Settings are restored before the process exits, so the device does not keep this
 			// form's trigger and terminator setup.
 			DeInitPara();
-			Application.Exit();
+			Application.ExitThread();
 		}
 
 		private void button1_Click(object sender, System.EventArgs e)
