@@ -108,8 +108,9 @@ static BOOL take_scan(void)
 {
 	static char line[sizeof barcode_data + FIX_LEN];
 	const char *file = path("BCS_SCAN", "scan.txt");
-	char *rest = NULL, *space;
-	size_t n = 0, got;
+	char *rest, *space;
+	long start;
+	size_t n;
 	FILE *f = fopen(file, "rb");
 
 	barcode_data[0] = barcode_type[0] = 0;
@@ -119,8 +120,12 @@ static BOOL take_scan(void)
 		fclose(f);
 		return 0;
 	}
-	while ((rest = realloc(rest, n + 4096)) && (got = fread(rest + n, 1, 4096, f)) > 0)
-		n += got;
+	start = ftell(f);
+	fseek(f, 0, SEEK_END);
+	n = (size_t)(ftell(f) - start);
+	fseek(f, start, SEEK_SET);
+	rest = malloc(n + 1);
+	n = rest ? fread(rest, 1, n, f) : 0;
 	fclose(f);
 	if ((f = fopen(file, "wb"))) {
 		fwrite(rest, 1, n, f);
@@ -199,26 +204,24 @@ BOOL BCS_CheckNetworkStat(void) { load(); return s.wlan; }
 BOOL BCS_ConnectWlan(void) { load(); return s.wlan; }
 
 /* BATorAC: 0 battery, 1 AC; any other selector reads and changes nothing. */
-BYTE BCS_GetBkLTimeOut(int source) { load(); return source == 0 || source == 1 ? s.backlight_timeout[source] : 0; }
-BYTE BCS_GetSuspendTimeOut(int source) { load(); return source == 0 || source == 1 ? s.suspend_timeout[source] : 0; }
-BOOL BCS_SetBkLTimeOut(int source, BYTE index)
+static BYTE get_per_source(const BYTE *table, int source)
+{
+	load();
+	return source == 0 || source == 1 ? table[source] : 0;
+}
+static BOOL set_per_source(BYTE *table, int source, BYTE index)
 {
 	load();
 	if (source != 0 && source != 1)
 		return 0;
-	s.backlight_timeout[source] = index;
+	table[source] = index;
 	save();
 	return 1;
 }
-BOOL BCS_SetSuspendTimeOut(int source, BYTE index)
-{
-	load();
-	if (source != 0 && source != 1)
-		return 0;
-	s.suspend_timeout[source] = index;
-	save();
-	return 1;
-}
+BYTE BCS_GetBkLTimeOut(int source) { return get_per_source(s.backlight_timeout, source); }
+BYTE BCS_GetSuspendTimeOut(int source) { return get_per_source(s.suspend_timeout, source); }
+BOOL BCS_SetBkLTimeOut(int source, BYTE index) { return set_per_source(s.backlight_timeout, source, index); }
+BOOL BCS_SetSuspendTimeOut(int source, BYTE index) { return set_per_source(s.suspend_timeout, source, index); }
 
 void BCS_GetPrefixCS(char *out) { load(); strcpy(out, s.prefix); }
 void BCS_GetSuffixCS(char *out) { load(); strcpy(out, s.suffix); }
