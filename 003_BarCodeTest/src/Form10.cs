@@ -390,6 +390,8 @@ namespace BarCodeTest
 
 		private void btnDefault_Click(object sender, System.EventArgs e)
 		{
+			BScanner.SetDefault();
+			this.Close();
 		}
 
 		private void Form10_Closing(object sender, System.ComponentModel.CancelEventArgs e)

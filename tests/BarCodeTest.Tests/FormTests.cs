@@ -156,6 +156,16 @@ namespace BarCodeTest.Tests
 		}
 
 		[Fact]
+		public void BarcodeSettingsDefaultSwitchesTheSymbologiesBackOnAndCloses()
+		{
+			Set("Code93", false);
+			Form10 form = Device.Open<Form10>();
+			Device.Field<Button>(form, "btnDefault").PerformClick();
+			Assert.True(Get("Code93"));
+			Assert.True(form.IsDisposed);
+		}
+
+		[Fact]
 		public void OptionsWritesTheValuesThatANewScreenShows()
 		{
 			Form5 form = Device.Open<Form5>();
