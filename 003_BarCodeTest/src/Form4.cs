@@ -146,7 +146,7 @@ namespace BarCodeTest
 			{			
 				if( openFileDialog1.FileName != null)
 				{
-					this.strpathInfo = openFileDialog1.FileName;
+					this.strpathInfo = openFileDialog1.FileName.Replace('/', '\\');
 					strAppPath2 ="\\";
 					index =  strpathInfo.CompareTo(strAppPath2);
 
@@ -155,9 +155,9 @@ namespace BarCodeTest
 					string[] strlst =  strAppPath.Split('\\');
 					strpathInfo = "";
 					// Hot-key paths are stored as \dir\;file, the same form the defaults in
-					// btnDefault_Click use. Only the first two path segments are kept, e.g.
+					// btnDefault_Click use. All segments but the last make the folder, e.g.
 					// "Windows" and "pword.exe" give \Windows\;pword.exe.
-					strpathInfo = strpathInfo + "\\" + strlst[0] + "\\;" +  strlst[1];
+					strpathInfo = strpathInfo + "\\" + string.Join("\\", strlst, 0, strlst.Length - 1) + "\\;" +  strlst[strlst.Length - 1];
 					textBox1.Text = strpathInfo;
 
 				}			

@@ -80,6 +80,28 @@ namespace BarCodeTest.Tests
 			return text;
 		}
 
+		/// <summary>Runs the action and, in the file dialog it shows, types the file's name and clicks Open.</summary>
+		public static void PickFile(Action action, string file)
+		{
+			Timer timer = new Timer();
+			timer.Interval = 50;
+			timer.Tick += delegate
+			{
+				foreach (Form box in new System.Collections.ArrayList(Application.OpenForms))
+					if (box.GetType().Name == "DialogForm")
+					{
+						timer.Stop();
+						object dialog = Field<object>(box, "owner");
+						BindingFlags flags = BindingFlags.NonPublic | BindingFlags.Instance;
+						((ComboBox)typeof(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog)).Text = file;
+						((Button)typeof(FileDialog).GetField("openSaveButton", flags).GetValue(dialog)).PerformClick();
+					}
+			};
+			timer.Start();
+			action();
+			timer.Dispose();
+		}
+
 		/// <summary>A click as the control itself raises it, for check boxes that have no PerformClick.</summary>
 		public static void Click(Control control)
 		{

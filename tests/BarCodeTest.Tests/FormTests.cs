@@ -109,6 +109,25 @@ namespace BarCodeTest.Tests
 			Assert.Equal(new[] { "\\Windows\\;iesample.exe", "\\Windows\\;pword.exe", "\\Windows\\;pmail.exe", "\\Windows\\;explorer.exe" }, programs);
 		}
 
+		[Fact]
+		public void ApSettingsOpenFileStoresTheFolderAndFileOfThePickedProgram()
+		{
+			string folder = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "bcs-tests-" + Guid.NewGuid().ToString("N"), "app");
+			System.IO.Directory.CreateDirectory(folder);
+			string file = System.IO.Path.Combine(folder, "tool.exe");
+			System.IO.File.WriteAllText(file, "");
+			Form4 form = Device.Open<Form4>();
+			Device.Field<ComboBox>(form, "comboBox1").SelectedIndex = 2;
+			Device.PickFile(Device.Field<Button>(form, "btnOpenFile").PerformClick, file);
+			string expected = folder.Replace('/', '\\') + "\\;tool.exe";
+			Assert.Equal(expected, Device.Field<TextBox>(form, "textBox1").Text);
+
+			Device.Field<Button>(form, "btnOK").PerformClick();
+			string program = null, parameter = null;
+			scanner.GetHotKeyInfo(2, ref program, ref parameter);
+			Assert.Equal(expected, program);
+		}
+
 		// Form10's rows in order, by the CBScanner pair each reads and switches.
 		static readonly string[] rows = { "Code39", "Discrete2of5", "Chinese2of5", "Code93", "Matrix2of5", "IATA",
 			"Code128", "Code11", "MSI", "EAN13", "UPCE", "Interleaved2of5", "Codabar", "EAN8", "Code4",
