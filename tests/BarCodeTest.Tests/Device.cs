@@ -14,13 +14,14 @@ namespace BarCodeTest.Tests
 	/// </summary>
 	static class Device
 	{
-		static readonly string folder = Path.Combine(Path.GetTempPath(), "bcs-tests-" + Guid.NewGuid().ToString("N"));
+		/// <summary>The test run's own folder, which holds the state and scan files.</summary>
+		public static readonly string Folder = Path.Combine(Path.GetTempPath(), "bcs-tests-" + Guid.NewGuid().ToString("N"));
 
 		static Device()
 		{
-			Directory.CreateDirectory(folder);
-			Environment.SetEnvironmentVariable("BCS_STATE", Path.Combine(folder, "BCS.state"));
-			Environment.SetEnvironmentVariable("BCS_SCAN", Path.Combine(folder, "scan.txt"));
+			Directory.CreateDirectory(Folder);
+			Environment.SetEnvironmentVariable("BCS_STATE", Path.Combine(Folder, "BCS.state"));
+			Environment.SetEnvironmentVariable("BCS_SCAN", Path.Combine(Folder, "scan.txt"));
 		}
 
 		/// <summary>Every test starts from the device's defaults and an empty scan file.</summary>
@@ -63,38 +64,38 @@ namespace BarCodeTest.Tests
 		public static string AnswerMessageBox(Action action)
 		{
 			string text = null;
-			Timer timer = new Timer();
-			timer.Interval = 50;
-			timer.Tick += delegate
+			Answer(action, "MessageBoxForm", box =>
 			{
-				foreach (Form box in new System.Collections.ArrayList(Application.OpenForms))
-					if (box.GetType().Name == "MessageBoxForm")
-					{
-						text = Field<string>(box, "msgbox_text");
-						box.Close();
-					}
-			};
-			timer.Start();
-			action();
-			timer.Dispose();
+				text = Field<string>(box, "msgbox_text");
+				box.Close();
+			});
 			return text;
 		}
 
 		/// <summary>Runs the action and, in the file dialog it shows, types the file's name and clicks Open.</summary>
 		public static void PickFile(Action action, string file)
 		{
+			Answer(action, "DialogForm", box =>
+			{
+				object dialog = Field<object>(box, "owner");
+				BindingFlags flags = BindingFlags.NonPublic | BindingFlags.Instance;
+				((ComboBox)typeof(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog)).Text = file;
+				((Button)typeof(FileDialog).GetField("openSaveButton", flags).GetValue(dialog)).PerformClick();
+			});
+		}
+
+		/// <summary>Runs the action and answers the first window of the given kind that it shows.</summary>
+		static void Answer(Action action, string kind, Action<Form> answer)
+		{
 			Timer timer = new Timer();
 			timer.Interval = 50;
 			timer.Tick += delegate
 			{
 				foreach (Form box in new System.Collections.ArrayList(Application.OpenForms))
-					if (box.GetType().Name == "DialogForm")
+					if (box.GetType().Name == kind)
 					{
 						timer.Stop();
-						object dialog = Field<object>(box, "owner");
-						BindingFlags flags = BindingFlags.NonPublic | BindingFlags.Instance;
-						((ComboBox)typeof(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog)).Text = file;
-						((Button)typeof(FileDialog).GetField("openSaveButton", flags).GetValue(dialog)).PerformClick();
+						answer(box);
 					}
 			};
 			timer.Start();

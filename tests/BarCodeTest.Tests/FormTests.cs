@@ -112,7 +112,7 @@ namespace BarCodeTest.Tests
 		[Fact]
 		public void ApSettingsOpenFileStoresTheFolderAndFileOfThePickedProgram()
 		{
-			string folder = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "bcs-tests-" + Guid.NewGuid().ToString("N"), "app");
+			string folder = System.IO.Path.Combine(Device.Folder, "app");
 			System.IO.Directory.CreateDirectory(folder);
 			string file = System.IO.Path.Combine(folder, "tool.exe");
 			System.IO.File.WriteAllText(file, "");
