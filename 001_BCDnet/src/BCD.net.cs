@@ -199,13 +199,12 @@ namespace BCD.net
         /// <summary>
         /// The string goes down as a bare char array with no terminator appended, unlike
         /// SetHotKeyInfo. A null strPrefix throws NullReferenceException before the native call.
+        /// Always returns true; the native call gives no result back here.
         /// </summary>
         public bool SetPrefix(string strPrefix)
         {
             BCS.BCS_SetPrefix(strPrefix.ToCharArray());
-            // Returns the bReturn field, which nothing in this class ever assigns after its false
-            // initialiser.
-            return bReturn;
+            return true;
         }
         public string GetPrefix()
         {
@@ -227,13 +226,13 @@ namespace BCD.net
             return strSuffix;
         }
         /// <summary>
-        /// Same handling as SetPrefix: no terminator is added, and null throws before the native
-        /// call.
+        /// Same handling as SetPrefix: no terminator is added, null throws before the native
+        /// call, and the result is always true.
         /// </summary>
         public bool SetSuffix(string strSuffix)
         {
             BCS.BCS_SetSuffix(strSuffix.ToCharArray());
-            return bReturn;
+            return true;
         }
 
         public void OnVibrator()

@@ -71,8 +71,8 @@ namespace BarCodeTest.Tests
 			Assert.Equal("\\Windows\\;pmail.exe", program);
 			Assert.Equal("-n", parameter);
 
-			scanner.SetPrefix("[");
-			scanner.SetSuffix("]>");
+			Assert.True(scanner.SetPrefix("["));
+			Assert.True(scanner.SetSuffix("]>"));
 			Assert.Equal("[", scanner.GetPrefix());
 			Assert.Equal("]>", scanner.GetSuffix());
 		}
