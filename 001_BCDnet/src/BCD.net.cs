@@ -1,4 +1,5 @@
 using System;
+using System.Runtime.InteropServices;
 using System.Text;
 using System.Windows.Forms;
 using Microsoft.WindowsCE.Forms;
@@ -633,13 +634,21 @@ namespace BCD.net
             BCS.BCS_SetPacketFormat(state);
         }
         /// <summary>
-        /// Passes through whatever array the native call returns, including null; ByteToStr can
-        /// turn the NUL-terminated bytes into a string.
+        /// Copies the native buffer up to and including its first NUL, so ByteToStr can turn the
+        /// bytes into a string; a null buffer gives null.
         /// </summary>
         public byte[] GetBuffer()
         {
             byte[] pbBarcodeData = null;
-            pbBarcodeData = BCS.BCS_GetBuffer();
+            IntPtr pBuffer = BCS.BCS_GetBuffer();
+            if (pBuffer != IntPtr.Zero)
+            {
+                int iLen = 0;
+                while (Marshal.ReadByte(pBuffer, iLen) != 0)
+                    iLen++;
+                pbBarcodeData = new byte[iLen + 1];
+                Marshal.Copy(pBuffer, pbBarcodeData, 0, iLen + 1);
+            }
             return pbBarcodeData;
         }
         /// <summary>

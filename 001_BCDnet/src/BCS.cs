@@ -337,7 +337,7 @@ namespace BCD.net
 		public static extern void BCS_SetPacketFormat(bool state);
 
 		[DllImport("BCS.dll", EntryPoint="BCS_GetBuffer")]
-		public static extern byte[] BCS_GetBuffer();
+		public static extern System.IntPtr BCS_GetBuffer();
 
 		[DllImport("BCS.dll", EntryPoint="BCS_InitBarcode")]
 		public static extern bool BCS_InitBarcode();

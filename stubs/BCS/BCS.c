@@ -268,7 +268,7 @@ BYTE GetBarCodeByte(int i) { return i >= 0 && i < (int)sizeof barcode_data ? (BY
 void BCS_GetBarcodeDataCS(char *out) { copy(out, barcode_data, 1024); }
 void BCS_GetBarcodeTypeCS(char *out) { copy(out, barcode_type, 1024); }
 void BCS_CleanBarcodeData(void) { barcode_data[0] = barcode_type[0] = 0; }
-BYTE *BCS_GetBuffer(void) { return NULL; }
+BYTE *BCS_GetBuffer(void) { return (BYTE *)barcode_data; }
 void BCS_AppControlBarcode(BYTE on) { (void)on; }
 BOOL BCS_CheckAPPControlBarcodeNoUsed(void) { return 1; }
 BOOL BCS_SetContinueModeOnOff(BOOL on) { (void)on; return 1; }

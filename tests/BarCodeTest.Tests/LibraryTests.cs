@@ -84,6 +84,7 @@ namespace BarCodeTest.Tests
 			Assert.True(scanner.StartBarcodeScan());
 			Assert.Equal("AB 12", scanner.GetBarcodeData());
 			Assert.Equal("Code128", scanner.GetBarcodeType());
+			Assert.Equal("AB 12", scanner.ByteToStr(scanner.GetBuffer()));
 			Assert.True(scanner.StartBarcodeScan());
 			Assert.Equal("4006381333931", scanner.GetBarcodeData());
 			Assert.False(scanner.StartBarcodeScan());
