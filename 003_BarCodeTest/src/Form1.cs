@@ -201,7 +201,6 @@ namespace BarCodeTest
 
 		private void Form1_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			Application.ExitThread();
 		}
 	}//end class
 }//end name space

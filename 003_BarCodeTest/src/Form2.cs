@@ -107,8 +107,7 @@ namespace BarCodeTest
 		#endregion
 
 		/// <summary>
-		/// The message loop ends when this form closes. Form4 also ends it through
-		/// Application.ExitThread.
+		/// The message loop ends when this form closes.
 		/// </summary>
 		static void Main() 
 		{

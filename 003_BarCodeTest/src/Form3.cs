@@ -173,7 +173,6 @@ namespace BarCodeTest
 			if(iVal!=0)
 				BCS.SetWakeupKey(iVal);
 			Close();
-			Application.Exit();
 		}
 		#endregion
 		#region checkbox1
@@ -237,7 +236,6 @@ namespace BarCodeTest
 		#endregion
 		private void Form3_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			Application.ExitThread();
 		}
 	}//end class
 }//end name space

@@ -218,9 +218,6 @@ namespace BarCodeTest
 
 		private void Form4_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			// Application.ExitThread ends the whole program. Leaving this screen by OK, by Default or
-			// by the close box therefore also closes the main menu.
-			Application.ExitThread();		
 		}
 
 		private void btnDefault_Click(object sender, System.EventArgs e)

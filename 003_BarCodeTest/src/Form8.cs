@@ -176,10 +176,9 @@ namespace BarCodeTest
 
 		private void Form8_Closing(object sender, System.ComponentModel.CancelEventArgs e)
 		{
-			// Settings are restored before the process exits, so the device does not keep this
+			// Settings are restored as this screen closes, so the device does not keep this
 			// form's trigger and terminator setup.
 			DeInitPara();
-			Application.ExitThread();
 		}
 
 		private void button1_Click(object sender, System.EventArgs e)

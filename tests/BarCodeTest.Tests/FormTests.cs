@@ -128,6 +128,26 @@ namespace BarCodeTest.Tests
 			Assert.Equal(expected, program);
 		}
 
+		[Theory]
+		[InlineData("button6", typeof(Form8), "button1")]
+		[InlineData("button2", typeof(Form4), "btnOK")]
+		[InlineData("button3", typeof(Form1), "button1")]
+		[InlineData("button1", typeof(Form3), "button1")]
+		public void LeavingAScreenOfTheMainMenuLeavesTheMenuOpen(string menuButton, Type screen, string okButton)
+		{
+			Form2 menu = Device.Open<Form2>();
+			Form[] open = Application.OpenForms.Cast<Form>().ToArray();
+			Device.Field<Button>(menu, menuButton).PerformClick();
+			Form form = Application.OpenForms.Cast<Form>().Except(open).Single();
+			Assert.IsType(screen, form);
+
+			Device.Field<Button>(form, okButton).PerformClick();
+			Application.DoEvents();
+			Assert.True(form.IsDisposed);
+			Assert.True(menu.Visible);
+			menu.Close();
+		}
+
 		// Form10's rows in order, by the CBScanner pair each reads and switches.
 		static readonly string[] rows = { "Code39", "Discrete2of5", "Chinese2of5", "Code93", "Matrix2of5", "IATA",
 			"Code128", "Code11", "MSI", "EAN13", "UPCE", "Interleaved2of5", "Codabar", "EAN8", "Code4",
