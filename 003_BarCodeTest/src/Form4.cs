@@ -156,17 +156,19 @@ namespace BarCodeTest
 					strpathInfo = "";
 					// Hot-key paths are stored as \dir\;file, the same form the defaults in
 					// btnDefault_Click use. All segments but the last make the folder, e.g.
-					// "Windows" and "pword.exe" give \Windows\;pword.exe.
-					strpathInfo = strpathInfo + "\\" + string.Join("\\", strlst, 0, strlst.Length - 1) + "\\;" +  strlst[strlst.Length - 1];
+					// "Windows" and "pword.exe" give \Windows\;pword.exe, and a file in the root
+					// folder gives \;file.
+					strpathInfo = strpathInfo + "\\" + strAppPath.Substring(0, strAppPath.Length - strlst[strlst.Length - 1].Length) + ";" +  strlst[strlst.Length - 1];
 					textBox1.Text = strpathInfo;
 
 				}			
 			}				
+			openFileDialog1.Dispose();
 		}
 
 		private void comboBox1_SelectedIndexChanged(object sender, System.EventArgs e)
 		{
-			// Reset on every selection; the empty-path test below depends on this starting value.
+			// Reset on every selection, so a key with no stored program shows an empty path.
 			strPathInfo2 = "";
 			strAppParm ="";
 			ComboBox comboBox = (ComboBox)sender;
@@ -186,10 +188,8 @@ namespace BarCodeTest
 					BScanner.GetHotKeyInfo(3, ref strPathInfo2 , ref  strAppParm);
 					break;			
 			}
-			// An empty path leaves textBox1 as it was, so it may still show another key's program.
-			// The parameter box is always overwritten.
-			if(strPathInfo2.Length!= 0 )
-				textBox1.Text = strPathInfo2;
+			// Both boxes show the selected key's own entry.
+			textBox1.Text = strPathInfo2;
 			textBox2.Text = strAppParm;
 		}		
 

@@ -91,6 +91,9 @@ namespace BarCodeTest.Tests
 			Device.Field<ComboBox>(form, "comboBox1").SelectedIndex = 1;
 			Assert.Equal("\\Windows\\;pword.exe", Device.Field<TextBox>(form, "textBox1").Text);
 			Assert.Equal("-r", Device.Field<TextBox>(form, "textBox2").Text);
+			Device.Field<ComboBox>(form, "comboBox1").SelectedIndex = 3;
+			Assert.Equal("", Device.Field<TextBox>(form, "textBox1").Text);
+			Device.Field<ComboBox>(form, "comboBox1").SelectedIndex = 1;
 
 			Device.Field<TextBox>(form, "textBox2").Text = "-q";
 			Device.Field<Button>(form, "btnOK").PerformClick();
@@ -109,17 +112,27 @@ namespace BarCodeTest.Tests
 			Assert.Equal(new[] { "\\Windows\\;iesample.exe", "\\Windows\\;pword.exe", "\\Windows\\;pmail.exe", "\\Windows\\;explorer.exe" }, programs);
 		}
 
-		[Fact]
-		public void ApSettingsOpenFileStoresTheFolderAndFileOfThePickedProgram()
+		// A folder of the run's own, and the root folder (Path.Combine keeps a rooted second part).
+		[Theory]
+		[InlineData("app")]
+		[InlineData("/")]
+		public void ApSettingsOpenFileStoresTheFolderAndFileOfThePickedProgram(string name)
 		{
-			string folder = System.IO.Path.Combine(Device.Folder, "app");
+			string folder = System.IO.Path.Combine(Device.Folder, name);
 			System.IO.Directory.CreateDirectory(folder);
-			string file = System.IO.Path.Combine(folder, "tool.exe");
+			string file = System.IO.Path.Combine(folder, System.IO.Path.GetFileName(Device.Folder) + ".exe");
 			System.IO.File.WriteAllText(file, "");
 			Form4 form = Device.Open<Form4>();
 			Device.Field<ComboBox>(form, "comboBox1").SelectedIndex = 2;
-			Device.PickFile(Device.Field<Button>(form, "btnOpenFile").PerformClick, file);
-			string expected = folder.Replace('/', '\\') + "\\;tool.exe";
+			try
+			{
+				Device.PickFile(Device.Field<Button>(form, "btnOpenFile").PerformClick, file);
+			}
+			finally
+			{
+				System.IO.File.Delete(file);
+			}
+			string expected = (folder.TrimEnd('/') + "/").Replace('/', '\\') + ";" + System.IO.Path.GetFileName(file);
 			Assert.Equal(expected, Device.Field<TextBox>(form, "textBox1").Text);
 
 			Device.Field<Button>(form, "btnOK").PerformClick();
