@@ -85,11 +85,10 @@ namespace BCD.net
 
     /// <summary>
     /// Thin pass-through over the static BCS calls. Instances hold no device state except the
-    /// version string and bReturn, so several instances drive the same scanner.
+    /// version string, so several instances drive the same scanner.
     /// </summary>
     public class CBScanner
     {        
-        private bool bReturn = false;
         /// <summary>
         /// Reported by GetBCDVersion; it is independent of the native library and BCS versions read
         /// through the *VersionByte calls.
