@@ -45,8 +45,7 @@ namespace BCD.net
             {
                 System.Text.ASCIIEncoding asciiEncoding = new System.Text.ASCIIEncoding();
                 byte[] byteArray = new byte[] { (byte)asciiCode };
-                string strCharacter = asciiEncoding.GetString(byteArray, 0, 1);
-                return strCharacter;
+                return asciiEncoding.GetString(byteArray, 0, 1);
             }
             else
             {
@@ -63,13 +62,13 @@ namespace BCD.net
             // overwrites the same result and length.
             m_StrBarCodeData = "";
             m_unLen = 0;
-            foreach (byte unknown in InBytes)
+            foreach (byte ch in InBytes)
             {
                 // The character is appended before the zero check, so a terminating NUL is briefly
                 // part of the string until the Substring below trims it.
-                m_StrBarCodeData += Chr(unknown).ToString();
+                m_StrBarCodeData += Chr(ch).ToString();
 
-                if (unknown == 0)
+                if (ch == 0)
                     break;
 
                 m_unLen ++;
@@ -113,8 +112,7 @@ namespace BCD.net
         /// </summary>
         public string ByteToStr(byte[] InBytes)
         {
-            string strBarCode = BodyWindow.ByteToString(InBytes);
-            return strBarCode;
+            return BodyWindow.ByteToString(InBytes);
         }
 
         /// <summary>
@@ -156,8 +154,7 @@ namespace BCD.net
         /// </summary>
         public byte GetMacAddressByte(int indxMac)
         {
-            byte uChar = BCS.BCS_GetMacaddrByte(indxMac);
-            return uChar;
+            return BCS.BCS_GetMacaddrByte(indxMac);
         }
         /// <summary>
         /// BATorAC selects which of the two power-source settings is read; SetBkLTimeOutValue takes
@@ -165,8 +162,7 @@ namespace BCD.net
         /// </summary>
         public byte GetBkLTimeOutVal(int BATorAC)
         {
-            byte t_key = BCS.BCS_GetBkLTimeOut(BATorAC);
-            return t_key;
+            return BCS.BCS_GetBkLTimeOut(BATorAC);
         }
         /// <summary>
         /// Passes the selector and the index straight through without a range check and always
@@ -183,8 +179,7 @@ namespace BCD.net
         /// </summary>
         public byte GetSuspend(int BATorAC)
         {
-            byte t_key = BCS.BCS_GetSuspendTimeOut(BATorAC);
-            return t_key;
+            return BCS.BCS_GetSuspendTimeOut(BATorAC);
         }
         /// <summary>
         /// No range check on either argument, and the return is always true regardless of the
@@ -208,22 +203,18 @@ namespace BCD.net
         }
         public string GetPrefix()
         {
-            string strPrefix = null;
             // The native call writes into this StringBuilder, so its 1024-character capacity is
             // the room the result gets.
             StringBuilder pchPrefix = new StringBuilder(1024);
             BCS.BCS_GetPrefixCS(pchPrefix);
-            strPrefix = pchPrefix.ToString();
-            return strPrefix;
+            return pchPrefix.ToString();
         }
         public string GetSuffix()
         {
-            string strSuffix = null;
             // 1024-character buffer for the native call to fill, as in GetPrefix.
             StringBuilder pchSuffix = new StringBuilder(1024);
             BCS.BCS_GetSuffixCS(pchSuffix);
-            strSuffix = pchSuffix.ToString();
-            return strSuffix;
+            return pchSuffix.ToString();
         }
         /// <summary>
         /// Same handling as SetPrefix: no terminator is added, null throws before the native
@@ -285,9 +276,7 @@ namespace BCD.net
         }
         public int GetTriggerTimeOut()
         {
-            int iVal = 0;
-            iVal = BCS.BCS_GetTriggerTimeOut();
-            return iVal;
+            return BCS.BCS_GetTriggerTimeOut();
         }
         public bool SetTerminateCode(int iVal)
         {
@@ -300,9 +289,7 @@ namespace BCD.net
         }
         public int GetTerminateCode()
         {
-            int iVal = 0;
-            iVal = BCS.BCS_GetTCode();
-            return iVal;
+            return BCS.BCS_GetTCode();
         }
         public bool SetKeybdwedgeExKey(int iVal)
         {
@@ -315,9 +302,7 @@ namespace BCD.net
         }
         public int GetKeybdwedgeExKey()
         {
-            int iVal = 0;
-            iVal = BCS.BCS_GetKeybdwedgeExKey();
-            return iVal;
+            return BCS.BCS_GetKeybdwedgeExKey();
         }
         public bool SetBeepTimes(int iVal)
         {
@@ -330,9 +315,7 @@ namespace BCD.net
         }
         public int GetBeepTimes()
         {
-            int iVal = 0;
-            iVal = BCS.BCS_GetBeepTimes();
-            return iVal;
+            return BCS.BCS_GetBeepTimes();
         }
         public bool SetAutoScanInterval(int iVal)
         {
@@ -345,9 +328,7 @@ namespace BCD.net
         }
         public int GetAutoScanInterval()
         {
-            int iVal = 0;
-            iVal = BCS.BCS_GetAutoScanTimeInterval();
-            return iVal;
+            return BCS.BCS_GetAutoScanTimeInterval();
         }
 
         /// <summary>
@@ -360,13 +341,11 @@ namespace BCD.net
         }
         public byte GetSerialNumberByte(int iVal)
         {
-            byte byVal = BCS.BCS_GetSerialNoByte(iVal);
-            return byVal;
+            return BCS.BCS_GetSerialNoByte(iVal);
         }
         public byte GetWlanStatus()
         {
-            byte wlanStatus = BCS.BCS_GetWLANStatus();
-            return wlanStatus;
+            return BCS.BCS_GetWLANStatus();
         }
         public void SetWlanOnOff(bool OnOffWlan)
         {
@@ -374,8 +353,7 @@ namespace BCD.net
         }
         public byte GetWlanSignal()
         {
-            byte wlanSignal = BCS.BCS_GetWLANSignal();
-            return wlanSignal;
+            return BCS.BCS_GetWLANSignal();
         }
         /// <summary>
         /// Returns one byte of the native library version per index. GetBCDVersion reports this
@@ -383,13 +361,11 @@ namespace BCD.net
         /// </summary>
         public byte GetLibraryVersionByte(int iVal)
         {
-            byte version = BCS.BCS_GetLibVersionByte(iVal);
-            return version;
+            return BCS.BCS_GetLibVersionByte(iVal);
         }
         public byte GetBCSVersionByte(int iVal)
         {
-            byte version = BCS.BCS_GetBCSVersionByte(iVal);
-            return version;
+            return BCS.BCS_GetBCSVersionByte(iVal);
         }
         /// <summary>
         /// This is the fixed version string held in this class, not a value read from the device.
@@ -400,113 +376,91 @@ namespace BCD.net
         }
         public bool GetUPCA()
         {
-            bool bState = BCS.BCS_GETUPCA();
-            return bState;
+            return BCS.BCS_GETUPCA();
         }
         public bool GetUPCE()
         {
-            bool bState = BCS.BCS_GETUPCE();
-            return bState;
+            return BCS.BCS_GETUPCE();
         }
         public bool GetUPCE1()
         {
-            bool bState = BCS.BCS_GETUPCE1();
-            return bState;
+            return BCS.BCS_GETUPCE1();
         }
         public bool GetEAN8()
         {
-            bool bState = BCS.BCS_GETEAN8();
-            return bState;
+            return BCS.BCS_GETEAN8();
         }
         public bool GetEAN13()
         {
-            bool bState = BCS.BCS_GETEAN13();
-            return bState;
+            return BCS.BCS_GETEAN13();
         }
         public bool GetBooklandEAN()
         {
-            bool bState = BCS.BCS_GETBooklandEAN();
-            return bState;
+            return BCS.BCS_GETBooklandEAN();
         }
         public bool GetCouponCode()
         {
-            bool bState = BCS.BCS_GETCouponCode();
-            return bState;
+            return BCS.BCS_GETCouponCode();
         }
         public bool GetCode128()
         {
-            bool bState = BCS.BCS_GETCode128();
-            return bState;
+            return BCS.BCS_GETCode128();
         }
         public bool GetUCCEAN128()
         {
-            bool bState = BCS.BCS_GETUCCEAN128();
-            return bState;
+            return BCS.BCS_GETUCCEAN128();
         }
         public bool GetISBT128()
         {
-            bool bState = BCS.BCS_GETISBT128();
-            return bState;
+            return BCS.BCS_GETISBT128();
         }
         public bool GetCode39()
         {
-            bool bState = BCS.BCS_GETCode39();
-            return bState;
+            return BCS.BCS_GETCode39();
         }
         public bool GetTriopticCode39()
         {
-            bool bState = BCS.BCS_GETTriopticCode39();
-            return bState;
+            return BCS.BCS_GETTriopticCode39();
         }
         public bool GetCode93()
         {
-            bool bState = BCS.BCS_GETCode93();
-            return bState;
+            return BCS.BCS_GETCode93();
         }
         public bool GetCode11()
         {
-            bool bState = BCS.BCS_GETCode11();
-            return bState;
+            return BCS.BCS_GETCode11();
         }
         public bool GetInterleaved2of5()
         {
-            bool bState = BCS.BCS_GETInterleaved2of5();
-            return bState;
+            return BCS.BCS_GETInterleaved2of5();
         }
         public bool GetDiscrete2of5()
         {
-            bool bState = BCS.BCS_GETDiscrete2of5();
-            return bState;
+            return BCS.BCS_GETDiscrete2of5();
         }
         public bool GetChinese2of5()
         {
-            bool bState = BCS.BCS_GETChinese2of5();
-            return bState;
+            return BCS.BCS_GETChinese2of5();
         }
         public bool GetCodabar()
         {
-            bool bState = BCS.BCS_GETCodabar();
-            return bState;
+            return BCS.BCS_GETCodabar();
         }
         public bool GetMSI()
         {
-            bool bState = BCS.BCS_GETMSI();
-            return bState;
+            return BCS.BCS_GETMSI();
         }
         public bool GetRSS14()
         {
-            bool bState = BCS.BCS_GETRSS14();
-            return bState;
+            return BCS.BCS_GETRSS14();
         }
         public bool GetRSSLimited()
         {
-            bool bState = BCS.BCS_GETRSSLimited();
-            return bState;
+            return BCS.BCS_GETRSSLimited();
         }
         public bool GetRSSExpanded()
         {
-            bool bState = BCS.BCS_GETRSSExpanded();
-            return bState;
+            return BCS.BCS_GETRSSExpanded();
         }
         public void SetUPCA(bool state)
         {
@@ -598,8 +552,7 @@ namespace BCD.net
         }
         public bool StartBarcodeScan()
         {
-            bool bActive = BCS.BCS_StartBarcodeScan();
-            return bActive;
+            return BCS.BCS_StartBarcodeScan();
         }
         public void StopBarcodeScan()
         {
@@ -611,18 +564,15 @@ namespace BCD.net
         }
         public bool CheckAPPControlBarcodeNoUsed()
         {
-            bool bRet = BCS.BCS_CheckAPPControlBarcodeNoUsed();
-            return bRet;
+            return BCS.BCS_CheckAPPControlBarcodeNoUsed();
         }
         public bool GetSoftwareHandshaking()
         {
-            bool bState = BCS.BCS_GetSoftwareHandshaking();
-            return bState;
+            return BCS.BCS_GetSoftwareHandshaking();
         }
         public bool GetPacketFormat()
         {
-            bool bState = BCS.BCS_GetPacketFormat();
-            return bState;
+            return BCS.BCS_GetPacketFormat();
         }
         public void SetSoftwareHandshaking(bool state)
         {
@@ -656,35 +606,29 @@ namespace BCD.net
         /// </summary>
         public bool InitBarcode()
         {
-            bool bVal = BCS.BCS_InitBarcode();
-            return bVal;
+            return BCS.BCS_InitBarcode();
         }
         public bool CloseBarcode()
         {
-            bool bVal = BCS.BCS_CloseBarcode();
-            return bVal;
+            return BCS.BCS_CloseBarcode();
         }
         /// <summary>
         /// The native side fills a 1024-character buffer, so that is the most it can return.
         /// </summary>
         public string GetBarcodeData()
         {
-            string strData = null;
             StringBuilder pchData = new StringBuilder(1024);
             BCS.BCS_GetBarcodeDataCS(pchData);
-            strData = pchData.ToString();
-            return strData;
+            return pchData.ToString();
         }
         /// <summary>
         /// Filled by the native call into a 1024-character buffer, like GetBarcodeData.
         /// </summary>
         public string GetBarcodeType()
         {
-            string strBarcodeType = null;
             StringBuilder pchType = new StringBuilder(1024);
             BCS.BCS_GetBarcodeTypeCS(pchType);
-            strBarcodeType = pchType.ToString();
-            return strBarcodeType;
+            return pchType.ToString();
         }
         public bool GetFnKey()
         {
@@ -807,8 +751,7 @@ namespace BCD.net
         }
         public byte GetBlueToothStatus()
         {
-            byte blueToothStatus = BCS.BCS_GetBlueToothStatus();
-            return blueToothStatus;
+            return BCS.BCS_GetBlueToothStatus();
         }
         public void SetBlueToothOnOff(bool OnOffBT)
         {
@@ -832,26 +775,22 @@ namespace BCD.net
         /// </summary>
         public Int64 GetWlanBeacons()
         {
-            Int64 iVal = BCS.BCS_GetWlanBeacons();
-            return iVal;
+            return BCS.BCS_GetWlanBeacons();
         }
         public Int64 GetWlanChannel()
         {
-            Int64 iVal = BCS.BCS_GetWlanConnChannel();
-            return iVal;
+            return BCS.BCS_GetWlanConnChannel();
         }
         public int GetWLANSignaldbm()
         {
-            int iVal = BCS.BCS_GetWLANSignaldbm();
-            return iVal;
+            return BCS.BCS_GetWLANSignaldbm();
         }
         /// <summary>
         /// One byte of the access point MAC address per call, indexed like GetMacAddressByte.
         /// </summary>
         public byte GetWlanAPMACAddressByte(int indxMac)
         {
-            byte byVal = BCS.BCS_GetWlanAPMACAddress(indxMac);
-            return byVal;
+            return BCS.BCS_GetWlanAPMACAddress(indxMac);
         }
         public bool GetBCSettings()
         {
@@ -908,8 +847,7 @@ namespace BCD.net
         }
         public bool GetMaxicode()
         {
-            bool bState = BCS.BCS_GETMaxicode();
-            return bState;
+            return BCS.BCS_GETMaxicode();
         }
 
         public void SetAztec(bool state)
@@ -918,8 +856,7 @@ namespace BCD.net
         }
         public bool GetAztec()
         {
-            bool bState = BCS.BCS_GETAztec();
-            return bState;
+            return BCS.BCS_GETAztec();
         }
 
         public void SetPDF417(bool state)
@@ -928,8 +865,7 @@ namespace BCD.net
         }
         public bool GetPDF417()
         {
-            bool bState = BCS.BCS_GETPDF417();
-            return bState;
+            return BCS.BCS_GETPDF417();
         }
 
         public void SetQRCode(bool state)
@@ -938,8 +874,7 @@ namespace BCD.net
         }
         public bool GetQRCode()
         {
-            bool bState = BCS.BCS_GETQRCode();
-            return bState;
+            return BCS.BCS_GETQRCode();
         }
 
         public void SetUKPostal(bool state)
@@ -948,8 +883,7 @@ namespace BCD.net
         }
         public bool GetUKPostal()
         {
-            bool bState = BCS.BCS_GETUKPostal();
-            return bState;
+            return BCS.BCS_GETUKPostal();
         }
 
         public void SetUSPostnet(bool state)
@@ -958,8 +892,7 @@ namespace BCD.net
         }
         public bool GetUSPostnet()
         {
-            bool bState = BCS.BCS_GETUSPostnet();
-            return bState;
+            return BCS.BCS_GETUSPostnet();
         }
 
         public void SetMicroPDF417(bool state)
@@ -968,8 +901,7 @@ namespace BCD.net
         }
         public bool GetMicroPDF417()
         {
-            bool bState = BCS.BCS_GETMicroPDF417();
-            return bState;
+            return BCS.BCS_GETMicroPDF417();
         }
 
         public void SetMicroQR(bool state)
@@ -978,8 +910,7 @@ namespace BCD.net
         }
         public bool GetMicroQR()
         {
-            bool bState = BCS.BCS_GETMicroQR();
-            return bState;
+            return BCS.BCS_GETMicroQR();
         }
 
         public void SetMatrix2of5(bool state)
@@ -988,8 +919,7 @@ namespace BCD.net
         }
         public bool GetMatrix2of5()
         {
-            bool bState = BCS.BCS_GETMatrix2of5();
-            return bState;
+            return BCS.BCS_GETMatrix2of5();
         }
 
         public void SetDataMatrix(bool state)
@@ -998,8 +928,7 @@ namespace BCD.net
         }
         public bool GetDataMatrix()
         {
-            bool bState = BCS.BCS_GETDataMatrix();
-            return bState;
+            return BCS.BCS_GETDataMatrix();
         }
 
         public void SetIATA(bool state)
@@ -1008,8 +937,7 @@ namespace BCD.net
         }
         public bool GetIATA()
         {
-            bool bState = BCS.BCS_GETIATA();
-            return bState;
+            return BCS.BCS_GETIATA();
         }
 
         public void SetCode4(bool state)
@@ -1018,8 +946,7 @@ namespace BCD.net
         }
         public bool GetCode4()
         {
-            bool bState = BCS.BCS_GETCode4();
-            return bState;
+            return BCS.BCS_GETCode4();
         }
 
         public void SetKoreaCode35(bool state)
@@ -1028,8 +955,7 @@ namespace BCD.net
         }
         public bool GetKoreaCode35()
         {
-            bool bState = BCS.BCS_GETKoreaCode35();
-            return bState;
+            return BCS.BCS_GETKoreaCode35();
         }
 
         public void SetGTIN(bool state)
@@ -1038,8 +964,7 @@ namespace BCD.net
         }
         public bool GetGTIN()
         {
-            bool bState = BCS.BCS_GETGTIN();
-            return bState;
+            return BCS.BCS_GETGTIN();
         }
 
         public void SetUPCEAN25(bool state)
@@ -1048,8 +973,7 @@ namespace BCD.net
         }
         public bool GetUPCEAN25()
         {
-            bool bState = BCS.BCS_GETUPCEAN25();
-            return bState;
+            return BCS.BCS_GETUPCEAN25();
         }
     }
 }
