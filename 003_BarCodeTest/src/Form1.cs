@@ -20,8 +20,8 @@ namespace BarCodeTest
 		private System.Windows.Forms.CheckBox checkBox3;
 		private System.Windows.Forms.CheckBox checkBox4;
 
-		bool blRet;
-		bool blRet2;
+		bool blScanKey;
+		bool blFuncKey;
 		CBScanner BScanner = new CBScanner();
 		
 		public Form1()
@@ -145,10 +145,10 @@ namespace BarCodeTest
 		/// </summary>
 		private void Form1_Load(object sender, System.EventArgs e)
 		{
-			blRet=BCS.GetScanKey();
-			blRet2=BCS.GetFuncKey();
+			blScanKey=BCS.GetScanKey();
+			blFuncKey=BCS.GetFuncKey();
 
-			if(blRet)
+			if(blScanKey)
 			{
 				checkBox1.Checked = true;
 				checkBox2.Checked = false;
@@ -158,7 +158,7 @@ namespace BarCodeTest
 				checkBox1.Checked = false;
 				checkBox2.Checked = true;
 			}
-			if(blRet2)
+			if(blFuncKey)
 			{
 				checkBox3.Checked = true;
 				checkBox4.Checked = false;

@@ -235,8 +235,8 @@ namespace BarCodeTest
 			listView1.Items.Add(listViewItem1); 
 		}
 		/// <summary>
-		/// Reads one symbology's enabled state and adds its row. Cases 10–19 pass named constants,
-		/// which equal the case values.
+		/// Reads one symbology's enabled state and adds its row, under the constant that equals
+		/// the case value.
 		/// </summary>
 		private void InitSymbologyInfo(int nIndex)
 		{
@@ -246,31 +246,31 @@ namespace BarCodeTest
 				case 0://UNKnow_Code
 					break;
                 case 1://CODE39_32 
-					AddInfoToItem(1, BScanner.GetCode39()); 
+					AddInfoToItem(CODE39_32, BScanner.GetCode39()); 
 					break;
 				case 2://INDURSTRIAL2OF5    
-					AddInfoToItem(2, BScanner.GetDiscrete2of5()); 
+					AddInfoToItem(INDURSTRIAL2OF5, BScanner.GetDiscrete2of5()); 
 					break;
 				case 3://CHINA_POSTAGE
-					AddInfoToItem(3, BScanner.GetChinese2of5()); 
+					AddInfoToItem(CHINA_POSTAGE, BScanner.GetChinese2of5()); 
 					break;
 				case 4://CODE93                       
-					AddInfoToItem(4, BScanner.GetCode93()); 
+					AddInfoToItem(CODE93, BScanner.GetCode93()); 
 					break;
 				case 5://MATRIX2OF5    
-					AddInfoToItem(5, BScanner.GetMatrix2of5()); 
+					AddInfoToItem(MATRIX2OF5, BScanner.GetMatrix2of5()); 
 					break;
 				case 6://IATA    
-					AddInfoToItem(6, BScanner.GetIATA()); 
+					AddInfoToItem(IATA, BScanner.GetIATA()); 
 					break;
 				case 7://CODE128 CODE128 
-					AddInfoToItem(7, BScanner.GetCode128()); 
+					AddInfoToItem(CODE128, BScanner.GetCode128()); 
 					break;
 				case 8://CODE11       
-					AddInfoToItem(8, BScanner.GetCode11()); 
+					AddInfoToItem(CODE11, BScanner.GetCode11()); 
 					break;
 				case 9://MSI__PLESSEY                   
-					AddInfoToItem(9, BScanner.GetMSI()); 
+					AddInfoToItem(MSI__PLESSEY, BScanner.GetMSI()); 
 					break;
 				case 10://EAN_13__UPC_A              
 					AddInfoToItem(EAN_13__UPC_A, BScanner.GetEAN13()); 

@@ -139,8 +139,8 @@ namespace BarCodeTest
 
 		private void button4_Click(object sender, System.EventArgs e)
 		{
-			Form10 f15 = new Form10();
-			f15.Show();		
+			Form10 f10 = new Form10();
+			f10.Show();		
 		}
 
 		private void button5_Click(object sender, System.EventArgs e)
