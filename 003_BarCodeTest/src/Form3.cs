@@ -117,8 +117,7 @@ namespace BarCodeTest
 		#region function
 		private void Form3_Load(object sender, System.EventArgs e)
 		{
-			int iVal = BCS.GetWakeupKey();
-			SetWakeupKeyValToControl(iVal);
+			SetWakeupKeyValToControl(BCS.GetWakeupKey());
 		}
 		
 		

@@ -153,12 +153,11 @@ namespace BarCodeTest
 					strAppPath = strpathInfo.Substring(index ,strpathInfo.Length-1);
 
 					string[] strlst =  strAppPath.Split('\\');
-					strpathInfo = "";
 					// Hot-key paths are stored as \dir\;file, the same form the defaults in
 					// btnDefault_Click use. All segments but the last make the folder, e.g.
 					// "Windows" and "pword.exe" give \Windows\;pword.exe, and a file in the root
 					// folder gives \;file.
-					strpathInfo = strpathInfo + "\\" + strAppPath.Substring(0, strAppPath.Length - strlst[strlst.Length - 1].Length) + ";" +  strlst[strlst.Length - 1];
+					strpathInfo = "\\" + strAppPath.Substring(0, strAppPath.Length - strlst[strlst.Length - 1].Length) + ";" +  strlst[strlst.Length - 1];
 					textBox1.Text = strpathInfo;
 
 				}			

@@ -83,12 +83,11 @@ namespace BarCodeTest
 		#region function to conver integer to Ascii
 		private static string Chr(int asciiCode)
 		{
-			if(asciiCode >= 0 && asciiCode <= UNKNOW_TYPE)
+			if(asciiCode >= 0 && asciiCode <= 255)
 			{
 				System.Text.ASCIIEncoding asciiEncoding = new System.Text.ASCIIEncoding();
 				byte[] byteArray = {(byte)asciiCode};
-				string strCharacter = asciiEncoding.GetString(byteArray,0,1);
-				return strCharacter; 
+				return asciiEncoding.GetString(byteArray,0,1);
 			}
 			else
 				throw new System.ApplicationException("ASCII Code is not valid."); 
@@ -133,8 +132,7 @@ namespace BarCodeTest
 			for(i=0;i<4096;i++)
 				byData[i]=BCS.GetBarCodeByte(i);
 
-			string strTemp = BScanner.ByteToStr(byData);
-			textBox1.Text = strTemp;
+			textBox1.Text = BScanner.ByteToStr(byData);
 		}
 
 		private void Form8_Load(object sender, System.EventArgs e)
