@@ -18,14 +18,14 @@ namespace BCD.net
 		/// before calling. The marshaler then copies back up to the first null.
 		/// </summary>
 		[DllImport("BCS.dll", EntryPoint="BCS_GetHotKey")]
-		public static extern void BCS_GetHotKey(int select1, StringBuilder path1, StringBuilder path2);
+		public static extern void BCS_GetHotKey(int iKeyID, StringBuilder keyInfo, StringBuilder appParm);
 
 		/// <summary>
 		/// The char[] arrays are passed as 16-bit characters exactly as supplied. The marshaler
 		/// adds no terminating null, so any terminator must already be in the array.
 		/// </summary>
 		[DllImport("BCS.dll", EntryPoint="BCS_SetHotKey")]
-		public static extern void BCS_SetHotKey(int select1, char[] path1, char[] path2);
+		public static extern void BCS_SetHotKey(int iKeyID, char[] keyInfo, char[] appParm);
 
 		/// <summary>
 		/// The managed name differs from the exported name. Only EntryPoint decides which native

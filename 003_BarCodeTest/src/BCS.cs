@@ -14,13 +14,13 @@ namespace BarCodeTest
 		/// By default, bool is marshalled as a 4-byte Win32 BOOL.
 		/// </summary>
 		[DllImport("BCS.dll", EntryPoint="SetFuncKey")]
-		public static extern void SetFuncKey(bool blRet);
+		public static extern void SetFuncKey(bool blSet);
 
 		[DllImport("BCS.dll", EntryPoint="GetFuncKey")]
 		public static extern bool GetFuncKey();
 
 		[DllImport("BCS.dll", EntryPoint="SetScanKey")]
-		public static extern void SetScanKey(bool blRet);
+		public static extern void SetScanKey(bool blSet);
 
 		[DllImport("BCS.dll", EntryPoint="GetScanKey")]
 		public static extern bool GetScanKey();
